@@ -1,0 +1,5 @@
+Imports System.Math
+Partial Public Class CalculatorForm
+    Inherits System.Windows.Forms.Form
+
+End Class
