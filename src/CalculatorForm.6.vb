@@ -358,7 +358,7 @@ Partial Public Class CalculatorForm
             ' fading on, FadeInTimer_Tick sets it.
             If FadeMenuItem.Checked = False Then
                 FadeInTimer.Enabled = False
-                Me.Opacity = mshrOpacity
+                Me.Opacity = mshrOpacity / 100
             End If
             'Sets the back color of all the buttons to that of EqualsButton's
             OneButton.BackColor = EqualsButton.BackColor
