@@ -50,8 +50,8 @@ Partial Public Class CalculatorForm
             mblnPointAdded(mshrParenthesesSub, mshrSubscript(mshrParenthesesSub)) = True
         End If
 
-        ' While this is set, operators and E are refused, so a lone "-" is never converted to a
-        ' number.
+        ' While this is set, operators, E, ")" and "=" are refused, so a lone "-" is never converted
+        ' to a number.
         If ActiveControl.Text = "-" Then 'Specifies that the negative sign is added.
             mblnJustClickedNegative = True
         Else
@@ -249,7 +249,7 @@ Partial Public Class CalculatorForm
 
         'Code for a single operation.
         If mblnJustCalculated = False AndAlso mblnBeginningOfNumber = False AndAlso mblnJustClickedNegative = False AndAlso _
-        mshrSubscript(mshrParenthesesSub) < 30 Then
+        mstrInput <> "." AndAlso mstrInput <> "-." AndAlso mshrSubscript(mshrParenthesesSub) < 30 Then
 
             ' Slot k holds a number together with the operator that follows it. "2+3" gives slot 0
             ' = 2 with "+" and slot 1 = 3.
@@ -332,7 +332,8 @@ Partial Public Class CalculatorForm
 
         'The code for the right parenthesis.
 
-        If mshrRParentheses < mshrTotalParenthesesSub AndAlso mblnBeginningOfNumber = False Then
+        If mshrRParentheses < mshrTotalParenthesesSub AndAlso mblnBeginningOfNumber = False AndAlso mblnJustClickedNegative = False AndAlso _
+        mstrInput <> "." AndAlso mstrInput <> "-." Then
 
             'I have no idea why but it decided not to fucking work unless I did it this way. Don't mess with it.
             ExpressionTextBox.Text = ExpressionTextBox.Text & ")" 'Adds the right parenthesis to the expression.
@@ -491,6 +492,8 @@ Partial Public Class CalculatorForm
                 mstrInput = mdblInput(mshrParenthesesSub, mshrSubscript(mshrParenthesesSub))
                 mchaOperationUsed(mshrParenthesesSub, mshrSubscript(mshrParenthesesSub)) = Nothing
                 mblnBeginningOfNumber = False
+                ' Ans gets its value only when Equals reads the answer box, like a closed group.
+                If ExpressionTextBox.Text = "Ans" Then mblnJustClickedRParen = True
 
             Case ExpressionTextBox.Text.EndsWith(")") 'RParen.
                 ExpressionTextBox.Text = ExpressionTextBox.Text.Remove(ExpressionTextBox.Text.Length - 1, 1)
@@ -558,6 +561,12 @@ Partial Public Class CalculatorForm
                 ' mstrInput mirrors the typed characters, so the last character is removed from
                 ' both.
                 mstrInput = mstrInput.Remove(mstrInput.Length - 1, 1)
+                If mstrInput = "" Then mblnBeginningOfNumber = True
+                ' As after a digit, the display-only "+" in front of the exponent goes too.
+                If ExpressionTextBox.Text.EndsWith("E+") Then
+                    ExpressionTextBox.Text = ExpressionTextBox.Text.Remove(ExpressionTextBox.Text.Length - 1, 1)
+                    ExpressionTextBox.SelectionStart = ExpressionTextBox.Text.Length
+                End If
 
             Case ExpressionTextBox.Text.EndsWith("-")
                 ExpressionTextBox.Text = ExpressionTextBox.Text.Remove(ExpressionTextBox.Text.Length - 1, 1)
@@ -567,6 +576,7 @@ Partial Public Class CalculatorForm
 
             Case ExpressionTextBox.Text.EndsWith("Ans") 'Ans.
                 ExpressionTextBox.Text = ""
+                Clear()
                 ExpressionTextBox.SelectionStart = ExpressionTextBox.Text.Length
 
             Case Else 'A number.
@@ -586,6 +596,8 @@ Partial Public Class CalculatorForm
                 End If
 
         End Select
+        ' A lone minus left in front of the number is refused again, as right after typing it.
+        mblnJustClickedNegative = (mstrInput = "-")
 
         EqualsButton.Focus()
 

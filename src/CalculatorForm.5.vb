@@ -23,10 +23,12 @@ Partial Public Class CalculatorForm
         'If answer button was used before in the expression, it checks the answer textbox right before the equals button is clicked
         ' for answers to put into the expression before it is calculated.
         If mblnUsedAnsFunction Then
-            If AnswerTextBox.Text = "" Then
+            If AnswerTextBox.Text = "" OrElse AnswerTextBox.Text.EndsWith("Error") OrElse AnswerTextBox.Text.EndsWith("Undefined") Then
                 MessageBox.Show("There are no answers in the answer box.", "Numero", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ExpressionTextBox.Text &= "=Error"
-                AnswerTextBox.Text = ExpressionTextBox.Text
+                ' The last answer may be Error or Undefined, so the history is kept.
+                If Not mblnFirstAnswer Then AnswerTextBox.Text &= vbCrLf & vbCrLf
+                AnswerTextBox.Text &= ExpressionTextBox.Text
                 Clear()
                 ' With mblnJustCalculated set, the block below that appends a result is skipped,
                 ' so "=Error" is the only entry added. mblnFirstAnswer is cleared because the
@@ -44,7 +46,8 @@ Partial Public Class CalculatorForm
         End If
 
         'Checks to see if the expression can be calculated.
-        If Not mblnBeginningOfNumber AndAlso Not mblnJustClickedNegative AndAlso mshrRParentheses = mshrTotalParenthesesSub Then
+        If Not mblnBeginningOfNumber AndAlso Not mblnJustClickedNegative AndAlso mstrInput <> "." AndAlso mstrInput <> "-." AndAlso _
+        mshrRParentheses = mshrTotalParenthesesSub Then
             ' Fresh flags for every calculation. The bounds allow levels 0 to 10 and slots 0 to
             ' 30; the passes below read chrA+1 up to 30.
             ReDim blnMultareasOrDivideasWasUsed(10, 30)
@@ -395,5 +398,6 @@ Partial Public Class CalculatorForm
                 Next
             End If
         End If
+        OpacityForm.Dispose()
     End Sub
 End Class

@@ -31,8 +31,9 @@ Public Class JobTests
     <Fact>
     Public Sub NumberEntryTakesPointsSignsAndConstants()
         Dim f = StartCalculator()
-        Click(f, "- 2 ^ 2 = 1 . 5 * - 2 = π 5 =")
-        Assert.Equal(New String() {"-2^2=-4", "", "1.5*-2=-3", "", ChrW(960) & "=" & CStr(Math.PI)}, f.AnswerTextBox.Lines)
+        Click(f, "- 2 ^ 2 = 1 . 5 * - 2 = π 5 = . + = 5 = - . * 2 =")
+        Assert.Equal(New String() {"-2^2=-4", "", "1.5*-2=-3", "", ChrW(960) & "=" & CStr(Math.PI), "", ".5=0.5", "", "-.2=-0.2"},
+                     f.AnswerTextBox.Lines)
         f.Dispose()
     End Sub
 
@@ -47,8 +48,8 @@ Public Class JobTests
     <Fact>
     Public Sub ParenthesesGroupFirst()
         Dim f = StartCalculator()
-        Click(f, "( 2 + 3 ) * 4 = - ( 1 + ( 2 * 3 ) ) =")
-        Assert.Equal(New String() {"(2+3)*4=20", "", "-(1+(2*3))=-7"}, f.AnswerTextBox.Lines)
+        Click(f, "( 2 + 3 ) * 4 = - ( 1 + ( 2 * 3 ) ) = ( - ) . ) 5 ) =")
+        Assert.Equal(New String() {"(2+3)*4=20", "", "-(1+(2*3))=-7", "", "(-.5)=-0.5"}, f.AnswerTextBox.Lines)
         f.Dispose()
     End Sub
 
@@ -71,6 +72,8 @@ Public Class JobTests
         Dim f = StartCalculator()
         Click(f, "3 * 4 = * 2 =")
         Assert.Equal("Ans*2=24", f.AnswerTextBox.Lines.Last())
+        Click(f, "* Backspace = + Backspace Backspace 5 =")
+        Assert.Equal(New String() {"3*4=12", "", "Ans*2=24", "", "Ans=24", "", "5=5"}, f.AnswerTextBox.Lines)
         f.Dispose()
     End Sub
 
@@ -79,6 +82,8 @@ Public Class JobTests
         Dim f = StartCalculator()
         Click(f, "1 2 + 3 Backspace Backspace * sin Backspace 4 =")
         Assert.Equal("12*4=48", f.AnswerTextBox.Text)
+        Click(f, "- 5 Backspace + 5 = - π Backspace * 2 = . Backspace + 3 =")
+        Assert.Equal(New String() {"12*4=48", "", "-5=-5", "", "-2=-2", "", "Ans+3=1"}, f.AnswerTextBox.Lines)
         f.Dispose()
     End Sub
 

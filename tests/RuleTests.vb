@@ -31,6 +31,11 @@ Public Class RuleTests
         Assert.Equal("Ans*2=Error", f.AnswerTextBox.Text)
         Click(f, "*")
         Assert.Equal("Ans*2=Error", f.ExpressionTextBox.Text)
+        Click(f, "4 = *")
+        f.ClearLastAnswerMenuItem.PerformClick()
+        WhenDialogOpens(Sub(d) d.Close())
+        Click(f, "2 =")
+        Assert.Equal(New String() {"Ans*2=Error", "", "Ans*2=Error"}, f.AnswerTextBox.Lines)
         f.Dispose()
     End Sub
 
