@@ -14,11 +14,11 @@ Partial Public Class CalculatorForm
     Private Sub EqualsButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EqualsButton.Click
         'Calculates all of the numbers and functions.
 
-        Dim shrAnswers As Short, chrPositions As Integer, blnWereAnswersFound As Boolean
-        Dim blnMultareasOrDivideasWasUsed As Boolean(,), chrY As Integer
+        Dim shrAnswers As Short, intPositions As Integer, blnWereAnswersFound As Boolean
+        Dim blnFoldedIntoLaterSlot As Boolean(,), intY As Integer
         Dim strMath As String
-        Dim chrA, chrB As Integer
-        Dim blnValue As Boolean
+        Dim intA, intB As Integer
+        Dim blnFound As Boolean
 
         'If answer button was used before in the expression, it checks the answer textbox right before the equals button is clicked
         ' for answers to put into the expression before it is calculated.
@@ -35,9 +35,9 @@ Partial Public Class CalculatorForm
                 ' answer box now holds text.
                 mblnJustCalculated = True : mblnFirstAnswer = False
             Else
-                Dim shrLast As Integer
-                shrLast = AnswerTextBox.Text.LastIndexOf("=")
-                AnswerTextBox.Select(shrLast + 1, AnswerTextBox.Text.Length) 'Selects the numbers behind the equals sign in the answer box.
+                Dim intLast As Integer
+                intLast = AnswerTextBox.Text.LastIndexOf("=")
+                AnswerTextBox.Select(intLast + 1, AnswerTextBox.Text.Length) 'Selects the numbers behind the equals sign in the answer box.
                 ' The last answer is the text after the last "=" in the answer box, and it only
                 ' ever fills slot (0, 0), the first operand of the whole expression. Selecting it
                 ' also moves the answer box's selection.
@@ -49,121 +49,121 @@ Partial Public Class CalculatorForm
         If Not mblnBeginningOfNumber AndAlso Not mblnJustClickedNegative AndAlso mstrInput <> "." AndAlso mstrInput <> "-." AndAlso _
         mshrRParentheses = mshrTotalParenthesesSub Then
             ' Fresh flags for every calculation. The bounds allow levels 0 to 10 and slots 0 to
-            ' 30; the passes below read chrA+1 up to 30.
-            ReDim blnMultareasOrDivideasWasUsed(10, 30)
+            ' 30; the passes below read intA+1 up to 30.
+            ReDim blnFoldedIntoLaterSlot(10, 30)
             'Puts the last number in the parentheses subscript of the mdblInput into the array.
             If Not mblnJustClickedRParen Then
                 mdblInput(mshrParenthesesSub, mshrSubscript(mshrParenthesesSub)) = Convert.ToDouble(mstrInput)
             End If
             'Calculates the exponents.
             Do
-                For chrA = 0 To 29
+                For intA = 0 To 29
                     ' Powers, then products and quotients, then sums and differences each take one
                     ' left-to-right pass over the level, which gives the usual precedence.
-                    If mchaOperationUsed(mshrTotalParenthesesSub, chrA) = "^" Then
+                    If mchaOperationUsed(mshrTotalParenthesesSub, intA) = "^" Then
                         ' Powers fold left to right, so "2^3^2" is (2^3)^2 = 64.
-                        mdblInput(mshrTotalParenthesesSub, chrA + 1) = mdblInput(mshrTotalParenthesesSub, chrA) ^ mdblInput(mshrTotalParenthesesSub, chrA + 1)
-                        blnMultareasOrDivideasWasUsed(mshrTotalParenthesesSub, chrA) = True
+                        mdblInput(mshrTotalParenthesesSub, intA + 1) = mdblInput(mshrTotalParenthesesSub, intA) ^ mdblInput(mshrTotalParenthesesSub, intA + 1)
+                        blnFoldedIntoLaterSlot(mshrTotalParenthesesSub, intA) = True
 
                         ' A minus typed on a bare number binds looser than the power, so "-2^2"
                         ' gives -4. A base that came from parentheses has mshrParenthesesHere set,
                         ' so "(-2)^2" keeps 4.
-                        If mdblInput(mshrTotalParenthesesSub, chrA) < 0 AndAlso mshrParenthesesHere(mshrTotalParenthesesSub, chrA) = 0 AndAlso mdblInput(mshrTotalParenthesesSub, chrA + 1) > 0 Then
-                            mdblInput(mshrTotalParenthesesSub, chrA + 1) = mdblInput(mshrTotalParenthesesSub, chrA + 1) * -1
+                        If mdblInput(mshrTotalParenthesesSub, intA) < 0 AndAlso mshrParenthesesHere(mshrTotalParenthesesSub, intA) = 0 AndAlso mdblInput(mshrTotalParenthesesSub, intA + 1) > 0 Then
+                            mdblInput(mshrTotalParenthesesSub, intA + 1) = mdblInput(mshrTotalParenthesesSub, intA + 1) * -1
                         End If
                     End If
                 Next
 
                 'Calculates the multiplication and the divisions.
-                For chrA = 0 To 29
-                    If mchaOperationUsed(mshrTotalParenthesesSub, chrA) = "*" OrElse mchaOperationUsed(mshrTotalParenthesesSub, chrA) = "/" Then
-                        If mchaOperationUsed(mshrTotalParenthesesSub, chrA) = "*" Then
-                            chrB = 1 : blnValue = False
+                For intA = 0 To 29
+                    If mchaOperationUsed(mshrTotalParenthesesSub, intA) = "*" OrElse mchaOperationUsed(mshrTotalParenthesesSub, intA) = "/" Then
+                        If mchaOperationUsed(mshrTotalParenthesesSub, intA) = "*" Then
+                            intB = 1 : blnFound = False
                             Do
                                 ' A set flag means that slot's value was already folded into a
                                 ' later slot, so the product goes to the next slot still holding a
                                 ' live value. For "2*3^2" the power leaves 9 in slot 2 and flags
                                 ' slot 1, so 2*9 = 18 lands in slot 2.
-                                If Not blnMultareasOrDivideasWasUsed(mshrTotalParenthesesSub, chrA + chrB) Then
-                                    mdblInput(mshrTotalParenthesesSub, chrA + chrB) = mdblInput(mshrTotalParenthesesSub, chrA) * mdblInput(mshrTotalParenthesesSub, chrA + chrB)
-                                    blnMultareasOrDivideasWasUsed(mshrTotalParenthesesSub, chrA) = True
-                                    blnValue = True
+                                If Not blnFoldedIntoLaterSlot(mshrTotalParenthesesSub, intA + intB) Then
+                                    mdblInput(mshrTotalParenthesesSub, intA + intB) = mdblInput(mshrTotalParenthesesSub, intA) * mdblInput(mshrTotalParenthesesSub, intA + intB)
+                                    blnFoldedIntoLaterSlot(mshrTotalParenthesesSub, intA) = True
+                                    blnFound = True
                                 End If
-                                chrB += 1
-                            Loop Until blnValue = True
+                                intB += 1
+                            Loop Until blnFound = True
                         End If
-                        If mchaOperationUsed(mshrTotalParenthesesSub, chrA) = "/" Then
-                            chrB = 1 : blnValue = False
+                        If mchaOperationUsed(mshrTotalParenthesesSub, intA) = "/" Then
+                            intB = 1 : blnFound = False
                             Do
-                                If Not blnMultareasOrDivideasWasUsed(mshrTotalParenthesesSub, chrA + chrB) Then
-                                    mdblInput(mshrTotalParenthesesSub, chrA + chrB) = mdblInput(mshrTotalParenthesesSub, chrA) / mdblInput(mshrTotalParenthesesSub, chrA + chrB)
-                                    blnMultareasOrDivideasWasUsed(mshrTotalParenthesesSub, chrA) = True
-                                    blnValue = True
+                                If Not blnFoldedIntoLaterSlot(mshrTotalParenthesesSub, intA + intB) Then
+                                    mdblInput(mshrTotalParenthesesSub, intA + intB) = mdblInput(mshrTotalParenthesesSub, intA) / mdblInput(mshrTotalParenthesesSub, intA + intB)
+                                    blnFoldedIntoLaterSlot(mshrTotalParenthesesSub, intA) = True
+                                    blnFound = True
                                 End If
-                                chrB += 1
-                            Loop Until blnValue = True
+                                intB += 1
+                            Loop Until blnFound = True
                         End If
                     End If
                 Next
 
                 'Calculates the addition and the subtraction.
-                For chrA = 0 To 29
+                For intA = 0 To 29
                     ' Subtraction is stored as ChrW(8211), not the ASCII hyphen; a leading "-"
                     ' only marks negation, as in the function names.
-                    If mchaOperationUsed(mshrTotalParenthesesSub, chrA) = "+" OrElse mchaOperationUsed(mshrTotalParenthesesSub, chrA) = ChrW(8211) Then
-                        If mchaOperationUsed(mshrTotalParenthesesSub, chrA) = "+" Then
-                            chrB = 1 : blnValue = False
+                    If mchaOperationUsed(mshrTotalParenthesesSub, intA) = "+" OrElse mchaOperationUsed(mshrTotalParenthesesSub, intA) = ChrW(8211) Then
+                        If mchaOperationUsed(mshrTotalParenthesesSub, intA) = "+" Then
+                            intB = 1 : blnFound = False
                             Do
                                 ' Sums are not flagged because no later pass reads the flags. The
                                 ' running total moves right, so the level's result ends in its
                                 ' last slot, mshrSubscript(level). For "2+3*4" the product 12 sits
                                 ' in slot 2, and 2+12 = 14 replaces it.
-                                If Not blnMultareasOrDivideasWasUsed(mshrTotalParenthesesSub, chrA + chrB) Then
-                                    mdblInput(mshrTotalParenthesesSub, chrA + chrB) = mdblInput(mshrTotalParenthesesSub, chrA) + mdblInput(mshrTotalParenthesesSub, chrA + chrB)
-                                    blnValue = True
+                                If Not blnFoldedIntoLaterSlot(mshrTotalParenthesesSub, intA + intB) Then
+                                    mdblInput(mshrTotalParenthesesSub, intA + intB) = mdblInput(mshrTotalParenthesesSub, intA) + mdblInput(mshrTotalParenthesesSub, intA + intB)
+                                    blnFound = True
                                 End If
-                                chrB += 1
-                            Loop Until blnValue = True
+                                intB += 1
+                            Loop Until blnFound = True
                         End If
-                        If mchaOperationUsed(mshrTotalParenthesesSub, chrA) = ChrW(8211) Then
-                            chrB = 1 : blnValue = False
+                        If mchaOperationUsed(mshrTotalParenthesesSub, intA) = ChrW(8211) Then
+                            intB = 1 : blnFound = False
                             Do
-                                If Not blnMultareasOrDivideasWasUsed(mshrTotalParenthesesSub, chrA + chrB) Then
-                                    mdblInput(mshrTotalParenthesesSub, chrA + chrB) = mdblInput(mshrTotalParenthesesSub, chrA) - mdblInput(mshrTotalParenthesesSub, chrA + chrB)
-                                    blnValue = True
+                                If Not blnFoldedIntoLaterSlot(mshrTotalParenthesesSub, intA + intB) Then
+                                    mdblInput(mshrTotalParenthesesSub, intA + intB) = mdblInput(mshrTotalParenthesesSub, intA) - mdblInput(mshrTotalParenthesesSub, intA + intB)
+                                    blnFound = True
                                 End If
-                                chrB += 1
-                            Loop Until blnValue = True
+                                intB += 1
+                            Loop Until blnFound = True
                         End If
                     End If
                 Next
 
                 'The parentheses calculations and function calculations.  Places the answer of the parentheses calculation back
                 ' into the main equation.
-                chrY = 1
+                intY = 1
                 ' Level 0 is the whole expression and has no outer slot to fill.
                 If mshrTotalParenthesesSub > 0 Then
-                    blnValue = False
+                    blnFound = False
                     Do
                         'Finds where a parentheses calculation in the next parentheses is.
-                        For chrPositions = 0 To 30
+                        For intPositions = 0 To 30
                             ' The slot this level fills may sit in any lower-numbered level, not
-                            ' only the one just below. The search walks down one level per chrY
+                            ' only the one just below. The search walks down one level per intY
                             ' until it finds a slot whose mshrParenthesesHere equals this level's
                             ' number.
-                            If mshrParenthesesHere(mshrTotalParenthesesSub - chrY, chrPositions) = mshrTotalParenthesesSub Then
+                            If mshrParenthesesHere(mshrTotalParenthesesSub - intY, intPositions) = mshrTotalParenthesesSub Then
                                 'Calculates the functions.
-                                strMath = mstrMathFunction(mshrTotalParenthesesSub - chrY, chrPositions)
+                                strMath = mstrMathFunction(mshrTotalParenthesesSub - intY, intPositions)
                                 If strMath = "sqrt" OrElse strMath = "-sqrt" Then
                                     mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) = Sqrt(mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)))
                                     ' A leading "-" on the function name negates the result; it is
                                     ' applied after any unit conversion and rounding.
-                                    If mstrMathFunction(mshrTotalParenthesesSub - chrY, chrPositions).StartsWith("-") Then
+                                    If mstrMathFunction(mshrTotalParenthesesSub - intY, intPositions).StartsWith("-") Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) *= -1
                                     End If
                                 ElseIf strMath = "ln" OrElse strMath = "-ln" Then
                                     mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) = Log(mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)))
-                                    If mstrMathFunction(mshrTotalParenthesesSub - chrY, chrPositions).StartsWith("-") Then
+                                    If mstrMathFunction(mshrTotalParenthesesSub - intY, intPositions).StartsWith("-") Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) *= -1
                                     End If
                                 ElseIf strMath = "sin" OrElse strMath = "-sin" Then
@@ -177,7 +177,7 @@ Partial Public Class CalculatorForm
                                     If Abs(mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub))) <= 0.0000000009 Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) = 0
                                     End If
-                                    If mstrMathFunction(mshrTotalParenthesesSub - chrY, chrPositions).StartsWith("-") Then
+                                    If mstrMathFunction(mshrTotalParenthesesSub - intY, intPositions).StartsWith("-") Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) *= -1
                                     End If
                                 ElseIf strMath = "cos" OrElse strMath = "-cos" Then
@@ -188,7 +188,7 @@ Partial Public Class CalculatorForm
                                     If Abs(mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub))) <= 0.0000000009 Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) = 0
                                     End If
-                                    If mstrMathFunction(mshrTotalParenthesesSub - chrY, chrPositions).StartsWith("-") Then
+                                    If mstrMathFunction(mshrTotalParenthesesSub - intY, intPositions).StartsWith("-") Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) *= -1
                                     End If
                                 ElseIf strMath = "tan" OrElse strMath = "-tan" Then
@@ -206,7 +206,7 @@ Partial Public Class CalculatorForm
                                     If Abs(mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub))) >= 1000000000 Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) = Double.NaN
                                     End If
-                                    If mstrMathFunction(mshrTotalParenthesesSub - chrY, chrPositions).StartsWith("-") Then
+                                    If mstrMathFunction(mshrTotalParenthesesSub - intY, intPositions).StartsWith("-") Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) *= -1
                                     End If
                                 ElseIf strMath = "csc" OrElse strMath = "-csc" Then
@@ -217,7 +217,7 @@ Partial Public Class CalculatorForm
                                     If Abs(mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub))) >= 1000000000 Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) = Double.NaN
                                     End If
-                                    If mstrMathFunction(mshrTotalParenthesesSub - chrY, chrPositions).StartsWith("-") Then
+                                    If mstrMathFunction(mshrTotalParenthesesSub - intY, intPositions).StartsWith("-") Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) *= -1
                                     End If
                                 ElseIf strMath = "sec" OrElse strMath = "-sec" Then
@@ -228,7 +228,7 @@ Partial Public Class CalculatorForm
                                     If Abs(mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub))) >= 1000000000 Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) = Double.NaN
                                     End If
-                                    If mstrMathFunction(mshrTotalParenthesesSub - chrY, chrPositions).StartsWith("-") Then
+                                    If mstrMathFunction(mshrTotalParenthesesSub - intY, intPositions).StartsWith("-") Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) *= -1
                                     End If
                                 ElseIf strMath = "cot" OrElse strMath = "-cot" Then
@@ -246,7 +246,7 @@ Partial Public Class CalculatorForm
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) = Double.NaN
                                     End If
 
-                                    If mstrMathFunction(mshrTotalParenthesesSub - chrY, chrPositions).StartsWith("-") Then
+                                    If mstrMathFunction(mshrTotalParenthesesSub - intY, intPositions).StartsWith("-") Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) *= -1
                                     End If
                                 ElseIf strMath = "asin" OrElse strMath = "-asin" Then
@@ -257,7 +257,7 @@ Partial Public Class CalculatorForm
                                     If DegreesMenuItem.Checked Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) = 180 * mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) / Math.PI
                                     End If
-                                    If mstrMathFunction(mshrTotalParenthesesSub - chrY, chrPositions).StartsWith("-") Then
+                                    If mstrMathFunction(mshrTotalParenthesesSub - intY, intPositions).StartsWith("-") Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) *= -1
                                     End If
                                 ElseIf strMath = "acos" OrElse strMath = "-acos" Then
@@ -265,7 +265,7 @@ Partial Public Class CalculatorForm
                                     If DegreesMenuItem.Checked Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) = 180 * mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) / Math.PI
                                     End If
-                                    If mstrMathFunction(mshrTotalParenthesesSub - chrY, chrPositions).StartsWith("-") Then
+                                    If mstrMathFunction(mshrTotalParenthesesSub - intY, intPositions).StartsWith("-") Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) *= -1
                                     End If
                                 ElseIf strMath = "atan" OrElse strMath = "-atan" Then
@@ -273,7 +273,7 @@ Partial Public Class CalculatorForm
                                     If DegreesMenuItem.Checked Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) = 180 * mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) / Math.PI
                                     End If
-                                    If mstrMathFunction(mshrTotalParenthesesSub - chrY, chrPositions).StartsWith("-") Then
+                                    If mstrMathFunction(mshrTotalParenthesesSub - intY, intPositions).StartsWith("-") Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) *= -1
                                     End If
                                 ElseIf strMath = "acsc" OrElse strMath = "-acsc" Then
@@ -285,7 +285,7 @@ Partial Public Class CalculatorForm
                                     If DegreesMenuItem.Checked Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) = 180 * mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) / Math.PI
                                     End If
-                                    If mstrMathFunction(mshrTotalParenthesesSub - chrY, chrPositions).StartsWith("-") Then
+                                    If mstrMathFunction(mshrTotalParenthesesSub - intY, intPositions).StartsWith("-") Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) *= -1
                                     End If
                                 ElseIf strMath = "asec" OrElse strMath = "-asec" Then
@@ -294,7 +294,7 @@ Partial Public Class CalculatorForm
                                     If DegreesMenuItem.Checked Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) = 180 * mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) / Math.PI
                                     End If
-                                    If mstrMathFunction(mshrTotalParenthesesSub - chrY, chrPositions).StartsWith("-") Then
+                                    If mstrMathFunction(mshrTotalParenthesesSub - intY, intPositions).StartsWith("-") Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) *= -1
                                     End If
                                 ElseIf strMath = "acot" OrElse strMath = "-acot" Then
@@ -303,24 +303,24 @@ Partial Public Class CalculatorForm
                                     If DegreesMenuItem.Checked Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) = 180 * mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) / Math.PI
                                     End If
-                                    If mstrMathFunction(mshrTotalParenthesesSub - chrY, chrPositions).StartsWith("-") Then
+                                    If mstrMathFunction(mshrTotalParenthesesSub - intY, intPositions).StartsWith("-") Then
                                         mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub)) *= -1
                                     End If
                                 End If
 
                                 ' The group's last slot, with the function applied, replaces the
                                 ' matching slot in the outer level.
-                                mdblInput(mshrTotalParenthesesSub - chrY, chrPositions) = mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub))
-                                blnValue = True 'Perfroms the Do statment for the calculations inside of the parentheses.
+                                mdblInput(mshrTotalParenthesesSub - intY, intPositions) = mdblInput(mshrTotalParenthesesSub, mshrSubscript(mshrTotalParenthesesSub))
+                                blnFound = True 'Perfroms the Do statment for the calculations inside of the parentheses.
                                 ' mblnNegBeforeParen negates the placed value again, separately
                                 ' from any "-" on the function name.
-                                If mblnNegBeforeParen(mshrTotalParenthesesSub - chrY, chrPositions) Then
-                                    mdblInput(mshrTotalParenthesesSub - chrY, chrPositions) = mdblInput(mshrTotalParenthesesSub - chrY, chrPositions) * -1
+                                If mblnNegBeforeParen(mshrTotalParenthesesSub - intY, intPositions) Then
+                                    mdblInput(mshrTotalParenthesesSub - intY, intPositions) = mdblInput(mshrTotalParenthesesSub - intY, intPositions) * -1
                                 End If
                             End If
                         Next
-                        chrY += 1 'changes y to the next parentheses.
-                    Loop Until blnValue = True
+                        intY += 1 'changes y to the next parentheses.
+                    Loop Until blnFound = True
                 End If
                 'Changes the parentheses back to the original.
                 mshrTotalParenthesesSub -= 1S
@@ -372,7 +372,7 @@ Partial Public Class CalculatorForm
     ''' left as it was.
     ''' </summary>
     Private Sub OpacityMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpacityMenuItem.Click
-        Dim dblOriginal As Double = Opacity, chrNum As Integer
+        Dim dblTarget As Double, intNum As Integer
 
         'Shows the opacity form.
         Dim OpacityForm As New OpacityForm(Me)
@@ -381,20 +381,19 @@ Partial Public Class CalculatorForm
         'Checks that the ok button was clicked.
         If OpacityForm.DialogResult = DialogResult.OK Then
             ' The dialog gives a whole percent, so 75 becomes an Opacity of 0.75 on the next line.
-            ' From here on dblOriginal holds the target, not the starting opacity.
             mshrOpacity = Val(OpacityForm.OpacityNumericUpDown.Text)
-            dblOriginal = mshrOpacity / 100
+            dblTarget = mshrOpacity / 100
 
             'Fades away the Calculator application based on the original opacity and the end opacity.
-            If Opacity > dblOriginal Then
+            If Opacity > dblTarget Then
                 ' Steps one percent at a time and ends exactly on the target; fading from 100 to
                 ' 60 sets Opacity 41 times.
-                For chrNum = CInt(Opacity * 100) To CInt(dblOriginal * 100) Step -1
-                    Opacity = chrNum / 100
+                For intNum = CInt(Opacity * 100) To CInt(dblTarget * 100) Step -1
+                    Opacity = intNum / 100
                 Next
             Else
-                For chrNum = CInt(Opacity * 100) To CInt(dblOriginal * 100) Step 1
-                    Opacity = chrNum / 100
+                For intNum = CInt(Opacity * 100) To CInt(dblTarget * 100) Step 1
+                    Opacity = intNum / 100
                 Next
             End If
         End If

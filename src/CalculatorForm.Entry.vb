@@ -347,7 +347,7 @@ Partial Public Class CalculatorForm
                 mstrInput = "" 'Resets user input.
             End If
 
-            Dim shrTotalParenthesesSubTemp As Short = mshrParenthesesSub
+            Dim shrClosedParenthesesSub As Short = mshrParenthesesSub
             'The main idea is that when you press a right parenthesis, the program goes backwards from the current set of parentheses 
             'until it finds a left parenthesis, where it stops and resets the current parentheses by the difference of the right 
             'parentheses subscript minus the left parentheses subscript.
@@ -362,7 +362,7 @@ Partial Public Class CalculatorForm
 
             'mshrRParenClicked acts as a subscript in itself, and when the user presses LParen+1 right parens, that value gets stored in the
             'position held by mshrRParenClicked held by how many open parentheses are open at that moment.
-            mshrRParenClicked(shrTotalParenthesesSubTemp) = mshrParenthesesSub + 1
+            mshrRParenClicked(shrClosedParenthesesSub) = mshrParenthesesSub + 1
 
             ' This blocks digits right after ")" and tells the operator and E handlers not to
             ' convert mstrInput.

@@ -271,7 +271,7 @@ Partial Public Class CalculatorForm
                 Operation_Click(SubtractButton, System.EventArgs.Empty)
             Case "+"
                 AddButton.Focus()
-                Operation_click(AddButton, System.EventArgs.Empty)
+                Operation_Click(AddButton, System.EventArgs.Empty)
             Case "*"
                 MultiplyButton.Focus()
                 Operation_Click(MultiplyButton, System.EventArgs.Empty)
