@@ -14,7 +14,7 @@ Partial Public Class CalculatorForm
     Private Sub EqualsButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EqualsButton.Click
         'Calculates all of the numbers and functions.
 
-        Dim shrAnswers As Short, intPositions As Integer, blnWereAnswersFound As Boolean
+        Dim intPositions As Integer
         Dim blnFoldedIntoLaterSlot As Boolean(,), intY As Integer
         Dim strMath As String
         Dim intA, intB As Integer

@@ -312,7 +312,6 @@ Partial Public Class CalculatorForm
 
     Private Sub FadeInTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FadeInTimer.Tick
         'Fades the program in
-        Dim dblOpacity As Double
         Dim X As Integer
         ' The timer is disabled first so the fade runs once and does not restart on the next
         ' tick. The whole loop runs inside this one tick.
@@ -320,8 +319,7 @@ Partial Public Class CalculatorForm
         ' mshrOpacity is used as a percentage here. For example, 80 steps the opacity from
         ' 0.00 up to 0.80 in 0.01 steps.
         For X = 0 To mshrOpacity
-            dblOpacity = Convert.ToDouble(X / 100)
-            Me.Opacity = dblOpacity
+            Me.Opacity = X / 100
         Next
     End Sub
 
@@ -413,7 +411,6 @@ Partial Public Class CalculatorForm
     Private Sub CalculatorForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         'Writes changes to settings.dat file regarding the program settings
         Dim X As Integer
-        Dim dblOpacity As Double
         Dim wtrWriter As StreamWriter
         ' CreateText overwrites settings.dat each time the form closes. The WriteLine calls
         ' below fix the line order that CalculatorForm_Load reads back.
@@ -426,7 +423,7 @@ Partial Public Class CalculatorForm
         wtrWriter.WriteLine(Me.ForeColor.ToArgb().ToString())
         ' Booleans are written as their text form, which Load reads back with CBool.
         wtrWriter.WriteLine(DegreesMenuItem.Checked)
-        wtrWriter.WriteLine(CType(mshrOpacity, Int32))
+        wtrWriter.WriteLine(mshrOpacity)
         wtrWriter.WriteLine(TopMenuItem.Checked)
         wtrWriter.WriteLine(FadeMenuItem.Checked)
         wtrWriter.Close()
@@ -434,8 +431,7 @@ Partial Public Class CalculatorForm
             ' Opacity is turned back into a percentage and stepped down to zero. For example,
             ' 0.8 gives 80, 79 ... 0, so the form fades out after the settings are written.
             For X = CInt(Me.Opacity * 100) To 0 Step -1
-                dblOpacity = Convert.ToDouble(X / 100)
-                Me.Opacity = dblOpacity
+                Me.Opacity = X / 100
             Next
         End If
     End Sub

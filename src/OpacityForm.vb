@@ -25,7 +25,7 @@ Public Class OpacityForm
     Private Sub OpacityNumericUpDown_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles OpacityNumericUpDown.KeyPress
 
         ' Blocking the decimal point keeps the value a whole percentage.
-        If CStr(e.KeyChar) = "." Then e.Handled = True
+        If e.KeyChar = "."c Then e.Handled = True
 
         mblnUsedKeyboard = True 'Set so that highlighting text doesn´t start over when user is doing stuff with keyboard.
     End Sub
@@ -81,10 +81,7 @@ Public Class OpacityForm
 
     Private Sub HighlightText()
 
-        Dim intSize As Integer
-
-        intSize = OpacityNumericUpDown.Text.Length
         ' Selecting all the text lets the next typed digit replace the whole value.
-        OpacityNumericUpDown.Select(0, intSize)
+        OpacityNumericUpDown.Select(0, OpacityNumericUpDown.Text.Length)
     End Sub
 End Class
