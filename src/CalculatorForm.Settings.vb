@@ -287,8 +287,8 @@ Partial Public Class CalculatorForm
             Case ")"
                 RightParenthesisButton.Focus()
                 RightParenthesisButton_Click(RightParenthesisButton, System.EventArgs.Empty)
-            ' Chr(8) is the character KeyPress reports for the Backspace key.
-            Case Chr(8)
+            ' ControlChars.Back is the character KeyPress reports for the Backspace key.
+            Case ControlChars.Back
                 BackspaceButton.Focus()
                 BackspaceButton_Click(BackspaceButton, System.EventArgs.Empty)
             ' Both cases are listed so that Caps Lock or Shift does not stop the clear key.

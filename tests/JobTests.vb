@@ -111,7 +111,7 @@ Public Class JobTests
     <Fact>
     Public Sub KeyboardTypesTheExpression()
         Dim f = StartCalculator()
-        Type(f, "(2+3)*4^2/8- 19" & ChrW(8))
+        Type(f, "(2+3)*4^2/8- 19" & ControlChars.Back)
         f.AcceptButton.PerformClick()
         Assert.Equal("(2+3)*4^2/8–-1=11", f.AnswerTextBox.Text)
         Type(f, "7c1")
