@@ -1,6 +1,6 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>One test for each job in shared/JOBS.md, through CalculatorForm as Main creates it.</summary>
+''' <summary>One test for each thing a user does with Numero, through CalculatorForm as Main creates it.</summary>
 Public Class JobTests
 
     <Fact>

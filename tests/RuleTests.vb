@@ -1,4 +1,4 @@
-''' <summary>The rules and error paths that the jobs rest on, related cases grouped.</summary>
+''' <summary>The rules and error paths that the tests in JobTests rest on.</summary>
 Public Class RuleTests
 
     <Fact>
